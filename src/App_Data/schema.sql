@@ -1,0 +1,2 @@
+CREATE TABLE PasswordLists (PasswordListID INTEGER PRIMARY KEY, PasswordList TEXT, ImageFileName TEXT NOT NULL DEFAULT '', PasswordHash TEXT);
+CREATE TABLE Auditing (AuditID INTEGER PRIMARY KEY, ActivityType TEXT, Description TEXT, PasswordListID INTEGER, PasswordID INTEGER, AuditDate TEXT DEFAULT CURRENT_TIMESTAMP);
