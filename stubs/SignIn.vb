@@ -24,9 +24,8 @@ Public Class SignIn
             session("DialogLogoFileName") = settings("DialogLogoFileName")
         End If
 
-        If HttpContext.Current.Request.QueryString("PasswordListID") IsNot Nothing Then
-            session("PasswordListID") = HttpContext.Current.Request.QueryString("PasswordListID")
-        End If
+        Dim listID = HttpContext.Current.Request.QueryString("PasswordListID")
+        If listID IsNot Nothing Then session("PasswordListID") = listID
     End Sub
 
     Public Sub Dispose() Implements IHttpModule.Dispose

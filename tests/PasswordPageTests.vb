@@ -26,8 +26,9 @@ Public Class PasswordPageTests
 
     ' Adds a list whose password is "secret" and points Url at it.
     Function AddList(name As String) As Long
-        AddList = Query("INSERT INTO PasswordLists (PasswordList, PasswordHash) VALUES (@p0, '2bb80d537b1da3e38bd30361aa855686bde0eacd7162fef6a25fe97bf527a25b') RETURNING PasswordListID", name)
-        Url = Page & AddList
+        Dim id As Long = Query("INSERT INTO PasswordLists (PasswordList, PasswordHash) VALUES (@p0, '2bb80d537b1da3e38bd30361aa855686bde0eacd7162fef6a25fe97bf527a25b') RETURNING PasswordListID", name)
+        Url = Page & id
+        Return id
     End Function
 
     ' Counts the list's Auditing rows whose description holds the word outcome.
@@ -37,15 +38,17 @@ Public Class PasswordPageTests
 
     ' Opens Url, or posts the page's form back to it with target as __EVENTTARGET.
     Function Send(Optional target As String = Nothing, Optional password As String = "") As HttpResponseMessage
+        Dim response As HttpResponseMessage
         If target Is Nothing Then
-            Send = Client.GetAsync(Url).Result
+            response = Client.GetAsync(Url).Result
         Else
             Dim fields = Regex.Matches(Html, "type=""hidden"" name=""(\w+)"" id=""\w+"" value=""([^""]*)""").ToDictionary(Function(m) m.Groups(1).Value, Function(m) m.Groups(2).Value)
             fields("__EVENTTARGET") = target
             fields("Password") = password
-            Send = Client.PostAsync(Url, New FormUrlEncodedContent(fields)).Result
+            response = Client.PostAsync(Url, New FormUrlEncodedContent(fields)).Result
         End If
-        Html = Send.Content.ReadAsStringAsync().Result
+        Html = response.Content.ReadAsStringAsync().Result
+        Return response
     End Function
 
     <Fact>
