@@ -90,8 +90,11 @@ Public Class PasswordPageTests
         Send()
         Send("LogonButton", "wrong")
         Send("LogonButton", "wrong")
+        Dim form = Html
         Dim response = Send("LogonButton", "wrong")
         Assert.Equal("/passwords/auth/bruteforce.aspx", response.Headers.Location.ToString)
+        Html = form
+        Assert.Equal("/passwords/auth/bruteforce.aspx", Send("LogonButton", "secret").Headers.Location.ToString)
         Assert.Equal("/passwords/auth/bruteforce.aspx", Send().Headers.Location.ToString)
     End Sub
 

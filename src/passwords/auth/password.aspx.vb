@@ -60,11 +60,9 @@ Partial Class passwords_auth_password
     End Sub
 
     Protected Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Counter = Counter + 1
-
         ' After six ticks the status text resets and the timer stops until the next failed or
         ' blank attempt.
-        If Counter = 6 Then
+        If Threading.Interlocked.Increment(Counter) = 6 Then
             StatusLabel.Text = "Status: Awaiting Login"
             StatusLabel.ForeColor = Color.FromArgb(119, 119, 119)
 
@@ -84,6 +82,10 @@ Partial Class passwords_auth_password
     End Sub
 
     Public Sub AuthenticatePasswordList()
+        If Session("LoginFailureCount") >= Session("BruteForceAttempts") Then
+            HttpContext.Current.Response.Redirect("/passwords/auth/bruteforce.aspx", True)
+        End If
+
         ' A blank password is neither audited nor counted as a failure.
         If Password.Text = "" Then
             StatusLabel.Text = "Status: Password cannot be blank."
