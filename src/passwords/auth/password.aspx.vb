@@ -37,8 +37,7 @@ Partial Class passwords_auth_password
     End Sub
 
     Sub QueryPasswordListOptions()
-        Dim _dtPasswordList As DataTable = New DataTable
-        _dtPasswordList = Passwordstate.PasswordList.QueryPasswordListAccess({CStr(Session("PasswordListID"))})
+        Dim _dtPasswordList As DataTable = Passwordstate.PasswordList.QueryPasswordListAccess({CStr(Session("PasswordListID"))})
 
         ' With no rows the title and image keep their markup defaults; with several rows the last
         ' row wins.
