@@ -97,7 +97,7 @@ Partial Class passwords_auth_password
             Session.Item("PasswordListAuthenticated_" & Session("PasswordListID")) = True
             Session("LoginFailureCount") = 0
 
-            Passwordstate.Audit.AddAuditing("Password List Authentication", CStr(Session("FirstName") & " " & Session("Surname") & " (" & Session("UserID") & ") successfully authenticated (Separate Password Authentication) to the Password List called '" & TitleLabel.Text & "'."), CInt(Session("PasswordListID")), 0)
+            Passwordstate.Audit.AddAuditing("Password List Authentication", Session("FirstName") & " " & Session("Surname") & " (" & Session("UserID") & ") successfully authenticated (Separate Password Authentication) to the Password List called '" & TitleLabel.Text & "'.", CInt(Session("PasswordListID")), 0)
         Else
             StatusLabel.Text = "Status: Incorrect Password"
             StatusLabel.ForeColor = Color.Red
@@ -105,7 +105,7 @@ Partial Class passwords_auth_password
 
             ' A failure revokes any earlier success for this list in the session.
             Session.Item("PasswordListAuthenticated_" & Session("PasswordListID")) = False
-            Passwordstate.Audit.AddAuditing("Password List Authentication", CStr(HttpContext.Current.Session("FirstName") & " " & HttpContext.Current.Session("Surname") & " (" & HttpContext.Current.Session("UserID") & ") failed to authenticate (Separate Password Authentication) to the Password List called '" & TitleLabel.Text & "'."), CInt(Session("PasswordListID")), 0)
+            Passwordstate.Audit.AddAuditing("Password List Authentication", HttpContext.Current.Session("FirstName") & " " & HttpContext.Current.Session("Surname") & " (" & HttpContext.Current.Session("UserID") & ") failed to authenticate (Separate Password Authentication) to the Password List called '" & TitleLabel.Text & "'.", CInt(Session("PasswordListID")), 0)
 
             ' Counted before the check, so with BruteForceAttempts = 3 the third failure makes the
             ' count 3 and redirects at once.
